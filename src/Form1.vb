@@ -5,8 +5,8 @@ Imports System.Threading
 Public Class Form1
 
     Private EthGelen As String
-    Private AyarIP As String = "192.168.16.251"
-    Private AyarPort As String = "10005"
+    Private AyarIP As String = My.Settings.AyarIP
+    Private AyarPort As String = My.Settings.AyarPort
 
     Private Mx08_Connect_Status As Boolean
     Private Mx08ETHSocket As Socket

@@ -39,6 +39,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.16.251")>  _
+        Public ReadOnly Property AyarIP() As String
+            Get
+                Return CType(Me("AyarIP"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("10005")>  _
+        Public ReadOnly Property AyarPort() As String
+            Get
+                Return CType(Me("AyarPort"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
