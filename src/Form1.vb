@@ -47,9 +47,10 @@ Public Class Form1
         Do
             Application.DoEvents()
             bytesAlındı = Durum.Receive(Dizi, Dizi.Length, 0)
+            ' Receive returns 0 when the peer closed the link, which is lost as on a receive error.
+            If bytesAlındı = 0 Then GoTo Hata
             YiğinAl = YiğinAl & Encoding.ASCII.GetString(Dizi, 0, bytesAlındı)
-            ' Reading stops once more than 24 characters have accumulated, or when Receive returns
-            ' 0 because the peer closed the link.
+            ' Reading stops once more than 24 characters have accumulated.
             If Len(YiğinAl) > 24 Then Exit Do
         Loop While Not bytesAlındı = 0
         Return YiğinAl
