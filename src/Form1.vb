@@ -72,8 +72,9 @@ Hata:
         Else : ServerSocket = Nothing
         End If
 ' If Connect throws, execution jumps here with ServerSocket still Nothing, so callers get Nothing
-' on any failure.
+' on any failure, and the TcpClient that did not connect is closed.
 Hata:
+        If ServerSocket Is Nothing And Not ClientSocket Is Nothing Then ClientSocket.Close()
         Return ServerSocket
     End Function
 
@@ -87,6 +88,7 @@ Hata:
                     Durum = Mx08_Oku(Mx08ETHSocket)
                     If Durum = "HATA" Then
                         Mx08_Connect_Status = False
+                        Mx08ETHSocket.Close()
                         Mx08ETHSocket = Nothing
                         Exit While
                     Else
@@ -94,6 +96,7 @@ Hata:
                     End If
                 Else
                     Mx08_Connect_Status = False
+                    Mx08ETHSocket.Close()
                     Mx08ETHSocket = Nothing
                     Exit While
                 End If
