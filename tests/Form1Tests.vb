@@ -49,7 +49,12 @@ Public Class Form1Tests
             Assert.True(Bekle(Function() Form.Pik10.Image Is Form.PikK.Image))
             Dim Gösterge As New Mx08Stub.Mx08Stub(Port)
             Assert.True(Bekle(Function() Form.Pik10.Image Is Form.PikY.Image))
+            ' A link that the indicator closes reads as lost, not as an empty reply.
+            Dim Bağlantı As New Net.Sockets.TcpClient("127.0.0.1", Port)
+            Bağlantı.Client.Send(Text.Encoding.ASCII.GetBytes("10P" & vbCrLf))
+            Assert.StartsWith("10P", Form.Mx08_Oku(Bağlantı.Client))
             Gösterge.Durdur()
+            Assert.Equal("HATA", Form.Mx08_Oku(Bağlantı.Client))
             Assert.True(Bekle(Function() Form.Pik10.Image Is Form.PikK.Image))
             Gösterge = New Mx08Stub.Mx08Stub(Port)
             Assert.True(Bekle(Function() Form.Pik10.Image Is Form.PikY.Image))
