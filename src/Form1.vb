@@ -46,7 +46,7 @@ Public Class Form1
         On Error GoTo Hata
         Do
             Application.DoEvents()
-            bytesAlındı = Durum.Receive(Dizi, Dizi.Length, 0)
+            bytesAlındı = Durum.Receive(Dizi, Dizi.Length, SocketFlags.None)
             ' Receive returns 0 when the peer closed the link, which is lost as on a receive error.
             If bytesAlındı = 0 Then GoTo Hata
             YiğinAl = YiğinAl & Encoding.ASCII.GetString(Dizi, 0, bytesAlındı)
@@ -118,7 +118,7 @@ Hata:
         ' is ignored.
         On Error Resume Next
         Dizi = System.Text.ASCIIEncoding.ASCII.GetBytes(Data)
-        Durum.Send(Dizi, Dizi.Length, 0)
+        Durum.Send(Dizi, Dizi.Length, SocketFlags.None)
     End Sub
 
     Sub LedStatus()
