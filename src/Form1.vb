@@ -129,9 +129,7 @@ Hata:
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim DurumX As String
         On Error Resume Next
-        DurumX = ""
         If Mx08_Connect_Status = True Then
             ' The reply to the previous request is parsed before the next "10P" is sent, so the
             ' shown weight is one tick (400 ms) behind.
