@@ -142,15 +142,15 @@ Hata:
 
     Sub AgrYerleştir()
         Dim BulunanText As String
-        Dim BulunanText2 As Integer
+        Dim BulunanYer As Integer
         ' The reply is read once, so one that the reader thread stores meanwhile is kept for the next tick.
         BulunanText = EthGelen
 
-        BulunanText2 = InStr(1, BulunanText, "10P")
-        If Not BulunanText2 = 0 Then
+        BulunanYer = InStr(1, BulunanText, "10P")
+        If Not BulunanYer = 0 Then
             ' The weight field starts five characters after the "10P" marker and is eight
             ' characters wide. With "10P" at position 1, characters 6 to 13 are shown.
-            LC1A.Text = Mid(BulunanText, BulunanText2 + 5, 8)
+            LC1A.Text = Mid(BulunanText, BulunanYer + 5, 8)
             ' Clearing stops the same reply from being shown again on later ticks; a newer one stays.
             Interlocked.CompareExchange(EthGelen, "", BulunanText)
         End If
