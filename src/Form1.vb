@@ -52,7 +52,7 @@ Public Class Form1
             YiğinAl = YiğinAl & Encoding.ASCII.GetString(Dizi, 0, bytesAlındı)
             ' Reading stops once more than 24 characters have accumulated.
             If Len(YiğinAl) > 24 Then Exit Do
-        Loop While Not bytesAlındı = 0
+        Loop
         Return YiğinAl
 Hata:
         ' Any receive error returns "HATA", which Mx08_Takip treats as a lost link.
